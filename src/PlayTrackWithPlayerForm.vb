@@ -82,7 +82,7 @@ Public Class PlayTrackWithPlayerForm
 
         If sPlayListFileAsStartupParm <> "" Then
             LoadPlayListFromFile(sPlayListFileAsStartupParm)
-            My.Settings.LastPlayList = "sPlayListFileAsStartupParm"
+            My.Settings.LastPlayList = sPlayListFileAsStartupParm
             My.Settings.Save()
         ElseIf My.Settings.LastPlayList <> "" Then
             If MessageBox.Show("Reload last playing Playlist?", "Restart", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = MsgBoxResult.Yes Then
