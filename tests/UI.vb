@@ -1,0 +1,80 @@
+Imports System.Reflection
+
+''' <summary>
+''' Drives the program as a user would: answers its modal windows in turn (a message box by the
+''' text of its button, a file dialog by the file names typed into it, any other window by an
+''' action of the test), and runs the message loop while a test waits.
+''' </summary>
+Friend Module UI
+    Private ReadOnly qAnswers As New Queue(Of Object)
+    Private ReadOnly hsAnswered As New HashSet(Of Form)
+    Private WithEvents tmrAnswer As Timer
+    Public ReadOnly lstMessages As New List(Of String)
+
+    Public Sub Answer(ByVal ParamArray oAnswers() As Object)
+        If tmrAnswer Is Nothing Then tmrAnswer = New Timer With {.Interval = 50, .Enabled = True}
+        For Each oAnswer As Object In oAnswers
+            qAnswers.Enqueue(oAnswer)
+        Next
+    End Sub
+
+    Public Sub Reset()
+        qAnswers.Clear()
+        lstMessages.Clear()
+    End Sub
+
+    Public ReadOnly Property Unanswered As Integer
+        Get
+            Return qAnswers.Count
+        End Get
+    End Property
+
+    Private Sub tmrAnswer_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles tmrAnswer.Tick
+        For Each frmOpen As Form In Application.OpenForms.Cast(Of Form).ToList
+            If Not frmOpen.Modal OrElse Not frmOpen.Visible OrElse Not hsAnswered.Add(frmOpen) Then Continue For
+            Dim oText As FieldInfo = frmOpen.GetType.GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic)
+            If oText IsNot Nothing Then lstMessages.Add(oText.GetValue(frmOpen))
+            If qAnswers.Count = 0 Then
+                lstMessages.Add("Unanswered window: " & frmOpen.Text)
+                frmOpen.Close()
+            ElseIf TypeOf qAnswers.Peek Is Action(Of Form) Then
+                CType(qAnswers.Dequeue, Action(Of Form))(frmOpen)
+            ElseIf oText IsNot Nothing Then
+                Click(frmOpen, qAnswers.Dequeue)
+            Else
+                Dim cboFileName As ComboBox = AllControls(frmOpen).OfType(Of ComboBox).First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown AndAlso c.GetType Is GetType(ComboBox))
+                cboFileName.Text = qAnswers.Dequeue
+                Click(frmOpen, "Open", "Save")
+            End If
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Clicks the first button of the window whose text is one of sTexts.
+    ''' </summary>
+    Public Sub Click(ByVal frmOpen As Form, ByVal ParamArray sTexts() As String)
+        AllControls(frmOpen).OfType(Of Button).First(Function(b) sTexts.Contains(b.Text.Replace("&", ""))).PerformClick()
+    End Sub
+
+    Public Function AllControls(ByVal ctlParent As Control) As IEnumerable(Of Control)
+        Return ctlParent.Controls.Cast(Of Control).SelectMany(Function(c) {c}.Concat(AllControls(c)))
+    End Function
+
+    ''' <summary>
+    ''' Runs the message loop until bDone holds, for at most iSeconds.
+    ''' </summary>
+    Public Function WaitUntil(ByVal bDone As Func(Of Boolean), Optional ByVal iSeconds As Integer = 10) As Boolean
+        Dim dtEnd As Date = Now.AddSeconds(iSeconds)
+        Do Until bDone()
+            If Now > dtEnd Then Return False
+            Application.DoEvents()
+            Threading.Thread.Sleep(20)
+        Loop
+        Return True
+    End Function
+
+    Public Sub Pump(Optional ByVal iMilliseconds As Integer = 300)
+        Dim dtEnd As Date = Now.AddMilliseconds(iMilliseconds)
+        WaitUntil(Function() Now > dtEnd)
+    End Sub
+End Module
