@@ -377,10 +377,9 @@ Public Class PlayTrackWithPlayerForm
                     Me.gvPlayList.Rows.Add(row)
                 End If
             Next
-            ' Runs backwards because each removal shrinks SelectedRows, and the indices still to
-            ' be visited must stay valid.
-            For iCounter As Integer = gvLstTracks.SelectedRows.Count - 1 To 0 Step -1
-                Me.gvLstTracks.Rows.Remove(gvLstTracks.SelectedRows(iCounter))
+            ' Removes a copy of the selection, because removing a row can change SelectedRows.
+            For Each selectedRow As DataGridViewRow In New Collections.ArrayList(gvLstTracks.SelectedRows)
+                Me.gvLstTracks.Rows.Remove(selectedRow)
             Next
             CalcDuration()
         End If
@@ -406,8 +405,8 @@ Public Class PlayTrackWithPlayerForm
                     Me.gvLstTracks.Rows.Add(row)
                 End If
             Next
-            For iCounter As Integer = gvPlayList.SelectedRows.Count - 1 To 0 Step -1
-                Me.gvPlayList.Rows.Remove(gvPlayList.SelectedRows(iCounter))
+            For Each selectedRow As DataGridViewRow In New Collections.ArrayList(gvPlayList.SelectedRows)
+                Me.gvPlayList.Rows.Remove(selectedRow)
             Next
             CalcDuration()
         End If
@@ -772,15 +771,15 @@ Public Class PlayTrackWithPlayerForm
 
     Private Sub btnRemoveFromList_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRemoveFromList.Click
         If Me.gvLstTracks.SelectedRows.Count > 0 Then
-            For iCounter As Integer = gvLstTracks.SelectedRows.Count - 1 To 0 Step -1
-                Me.gvLstTracks.Rows.Remove(gvLstTracks.SelectedRows(iCounter))
+            For Each selectedRow As DataGridViewRow In New Collections.ArrayList(gvLstTracks.SelectedRows)
+                Me.gvLstTracks.Rows.Remove(selectedRow)
             Next
         Else
             MessageBox.Show("Please select one or more tracks from the list and then click remove from list.", "Instructions", MessageBoxButtons.OK, MessageBoxIcon.Information)
         End If
     End Sub
 
-    Private Sub gvPlayList_CellContentClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles gvPlayList.CellContentClick
+    Private Sub gvPlayList_CellContentClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles gvPlayList.ColumnHeaderMouseClick
         If e.ColumnIndex = Cols.PauseAtEnd And e.RowIndex = -1 Then
             If e.RowIndex = -1 Then
                 For Each row As DataGridViewRow In gvPlayList.Rows

@@ -52,6 +52,22 @@ Public MustInherit Class ProgramTest
         frmMain.btnLoadTracks.PerformClick()
     End Sub
 
+    ''' <summary>
+    ''' Loads the files and adds them all to the playlist, ticked "Pause after song?" as <- Add does.
+    ''' </summary>
+    Protected Sub AddToPlaylist(ByVal ParamArray sPaths() As String)
+        LoadTracks(sPaths)
+        frmMain.gvLstTracks.SelectAll()
+        frmMain.btnAddToPlayList.PerformClick()
+    End Sub
+
+    Protected Sub SelectOnly(ByVal gvGrid As DataGridView, ByVal ParamArray iRows() As Integer)
+        gvGrid.ClearSelection()
+        For Each iRow As Integer In iRows
+            gvGrid.Rows(iRow).Selected = True
+        Next
+    End Sub
+
     Protected Function Column(ByVal gvGrid As DataGridView, ByVal iColumn As Integer) As String()
         Return gvGrid.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(iColumn).Value)).ToArray
     End Function

@@ -56,6 +56,13 @@ Friend Module UI
         AllControls(frmOpen).OfType(Of Button).First(Function(b) sTexts.Contains(b.Text.Replace("&", ""))).PerformClick()
     End Sub
 
+    ''' <summary>
+    ''' Calls a control's own handler of a mouse or key event, as the event loop does for a user.
+    ''' </summary>
+    Public Sub Raise(ByVal ctl As Control, ByVal sHandler As String, ByVal oArgs As EventArgs)
+        ctl.GetType.GetMethod(sHandler, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(ctl, {oArgs})
+    End Sub
+
     Public Function AllControls(ByVal ctlParent As Control) As IEnumerable(Of Control)
         Return ctlParent.Controls.Cast(Of Control).SelectMany(Function(c) {c}.Concat(AllControls(c)))
     End Function
