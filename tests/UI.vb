@@ -50,10 +50,10 @@ Friend Module UI
     End Sub
 
     ''' <summary>
-    ''' Clicks the first button of the window whose text is one of sTexts.
+    ''' Clicks the first button within ctlParent whose text is one of sTexts.
     ''' </summary>
-    Public Sub Click(ByVal frmOpen As Form, ByVal ParamArray sTexts() As String)
-        AllControls(frmOpen).OfType(Of Button).First(Function(b) sTexts.Contains(b.Text.Replace("&", ""))).PerformClick()
+    Public Sub Click(ByVal ctlParent As Control, ByVal ParamArray sTexts() As String)
+        Raise(AllControls(ctlParent).OfType(Of Button).First(Function(b) sTexts.Contains(b.Text.Replace("&", ""))), "OnClick", EventArgs.Empty)
     End Sub
 
     ''' <summary>
@@ -61,6 +61,16 @@ Friend Module UI
     ''' </summary>
     Public Sub Raise(ByVal ctl As Control, ByVal sHandler As String, ByVal oArgs As EventArgs)
         ctl.GetType.GetMethod(sHandler, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(ctl, {oArgs})
+    End Sub
+
+    ''' <summary>
+    ''' Delivers a typed character to the control as the event loop does when it has the focus.
+    ''' </summary>
+    Public Sub Type(ByVal ctl As Control, ByVal cKey As Char)
+        Const WM_CHAR As Integer = &H102
+        ctl.Focus()
+        Dim oMessage As Message = Message.Create(ctl.Handle, WM_CHAR, New IntPtr(AscW(cKey)), IntPtr.Zero)
+        ctl.GetType.GetMethod("WndProc", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(ctl, {oMessage})
     End Sub
 
     Public Function AllControls(ByVal ctlParent As Control) As IEnumerable(Of Control)
