@@ -38,7 +38,7 @@ Friend Module UI
                 lstMessages.Add("Unanswered window: " & frmOpen.Text)
                 frmOpen.Close()
             ElseIf TypeOf qAnswers.Peek Is Action(Of Form) Then
-                CType(qAnswers.Dequeue, Action(Of Form))(frmOpen)
+                frmOpen.BeginInvoke(qAnswers.Dequeue, frmOpen)
             ElseIf oText IsNot Nothing Then
                 Click(frmOpen, qAnswers.Dequeue)
             Else
