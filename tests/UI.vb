@@ -34,18 +34,22 @@ Friend Module UI
             If Not frmOpen.Modal OrElse Not frmOpen.Visible OrElse Not hsAnswered.Add(frmOpen) Then Continue For
             Dim oText As FieldInfo = frmOpen.GetType.GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic)
             If oText IsNot Nothing Then lstMessages.Add(oText.GetValue(frmOpen))
-            If qAnswers.Count = 0 Then
+            Dim oAnswer As Object = If(qAnswers.Count = 0, "", qAnswers.Dequeue)
+            Dim oDo As Action(Of Form) = TryCast(oAnswer, Action(Of Form))
+            If oAnswer.Equals("") Then
                 lstMessages.Add("Unanswered window: " & frmOpen.Text)
-                frmOpen.Close()
-            ElseIf TypeOf qAnswers.Peek Is Action(Of Form) Then
-                frmOpen.BeginInvoke(qAnswers.Dequeue, frmOpen)
-            ElseIf oText IsNot Nothing Then
-                Click(frmOpen, qAnswers.Dequeue)
-            Else
-                Dim cboFileName As ComboBox = AllControls(frmOpen).OfType(Of ComboBox).First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown AndAlso c.GetType Is GetType(ComboBox))
-                cboFileName.Text = qAnswers.Dequeue
-                Click(frmOpen, "Open", "Save")
+                oDo = Sub(f) f.Close()
+            ElseIf oDo Is Nothing AndAlso oText IsNot Nothing Then
+                oDo = Sub(f) Click(f, oAnswer)
+            ElseIf oDo Is Nothing Then
+                oDo = Sub(f)
+                          AllControls(f).OfType(Of ComboBox).First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown AndAlso c.GetType Is GetType(ComboBox)).Text = oAnswer
+                          Click(f, "Open", "Save")
+                      End Sub
             End If
+            ' Answered later, from the window's own message loop, so that a window it opens in turn
+            ' is answered too.
+            frmOpen.BeginInvoke(oDo, frmOpen)
         Next
     End Sub
 
