@@ -1,5 +1,3 @@
-Imports System.Reflection
-
 ''' <summary>
 ''' Drives the program as a user would: answers its modal windows in turn (a message box by the
 ''' text of its button, a file dialog by the file names typed into it, any other window by an
@@ -22,12 +20,6 @@ Friend Module UI
         qAnswers.Clear()
         lstMessages.Clear()
     End Sub
-
-    Public ReadOnly Property Unanswered As Integer
-        Get
-            Return qAnswers.Count
-        End Get
-    End Property
 
     Private Sub tmrAnswer_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles tmrAnswer.Tick
         For Each frmOpen As Form In Application.OpenForms.Cast(Of Form).ToList
