@@ -171,6 +171,7 @@ Namespace AxWMPLib
                 File.OpenRead(sFilePath).Dispose()
             Catch ex As Exception
                 [Error].Add("Cannot play the file " & sFilePath & ": " & ex.Message)
+                oCurrentMedia = Nothing
                 RaiseEvent ErrorEvent(Me, EventArgs.Empty)
                 SetState(WMPPlayState.wmppsStopped)
                 Return
