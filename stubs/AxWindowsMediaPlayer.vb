@@ -13,11 +13,6 @@ Namespace AxWMPLib
     End Class
 
     Public Class _WMPOCXEvents_CurrentItemChangeEvent
-        Public pdispMedia As Object
-
-        Public Sub New(ByVal pdispMedia As Object)
-            Me.pdispMedia = pdispMedia
-        End Sub
     End Class
 
     Public Class _WMPOCXEvents_KeyPressEvent
@@ -165,7 +160,7 @@ Namespace AxWMPLib
             iCurrent = iIndex
             oCurrentMedia = oPlaylist.Item(iIndex)
             Position = 0
-            RaiseEvent CurrentItemChange(Me, New _WMPOCXEvents_CurrentItemChangeEvent(oCurrentMedia))
+            RaiseEvent CurrentItemChange(Me, New _WMPOCXEvents_CurrentItemChangeEvent)
             Dim sFilePath As String = CType(oCurrentMedia, WMPMedia).sFilePath
             Try
                 File.OpenRead(sFilePath).Dispose()
