@@ -56,6 +56,7 @@ Public Class PlaylistFileTests
         Assert.Equal("", oSettings.LastPlayList)
         mnuRecent(2).PerformClick()
         Assert.Equal(sPaths(3), oSettings.LastPlayList)
+        Assert.Equal(sPaths.Skip(1).Reverse, oSettings.MostRecentPlayListCollection.Cast(Of String))
     End Sub
 
     <Fact>
