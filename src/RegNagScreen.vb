@@ -17,6 +17,16 @@ Public Class RegNagScreen
         End If
     End Sub
 
+    ''' <summary>
+    ''' Mono leaves the message boxes shown over this dialog undisposed, and finalizing them when the
+    ''' program ends fails; they are disposed with the dialog instead.
+    ''' </summary>
+    Private Sub RegNagScreen_FormClosed(ByVal sender As Object, ByVal e As FormClosedEventArgs) Handles Me.FormClosed
+        For Each frmOwned As Form In Me.OwnedForms
+            frmOwned.Dispose()
+        Next
+    End Sub
+
     Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click
         Me.Close()
     End Sub
