@@ -363,7 +363,7 @@ Public Class PlayTrackWithPlayerForm
     Private Sub btnAddToPlayList_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAddToPlayList.Click
         Dim bFoundPlay As Boolean
         If Me.gvLstTracks.SelectedRows.Count > 0 Then
-            Dim row As String()
+            Dim row As Object()
             For Each selectedItem As DataGridViewRow In gvLstTracks.SelectedRows
                 bFoundPlay = False
                 For Each PlayedItem As DataGridViewRow In gvPlayList.Rows
@@ -373,7 +373,7 @@ Public Class PlayTrackWithPlayerForm
                     End If
                 Next
                 If bFoundPlay = False Then
-                    row = New String() {selectedItem.Cells(TracksCols.Title).Value, True, selectedItem.Cells(TracksCols.TrackPath).Value}
+                    row = New Object() {selectedItem.Cells(TracksCols.Title).Value, True, selectedItem.Cells(TracksCols.TrackPath).Value}
                     Me.gvPlayList.Rows.Add(row)
                 End If
             Next
@@ -575,7 +575,7 @@ Public Class PlayTrackWithPlayerForm
         Try
             Dim sr As StreamReader
             Dim sLine As String
-            Dim row() As String
+            Dim row() As Object
             Dim rowFields() As String
             Try
                 sr = File.OpenText(sFileName)
@@ -595,7 +595,7 @@ Public Class PlayTrackWithPlayerForm
                     While sr.EndOfStream = False
                         sLine = sr.ReadLine
                         rowFields = sLine.Split("|")
-                        row = New String() {rowFields(Cols.Title), Convert.ToBoolean(rowFields(Cols.PauseAtEnd)), rowFields(Cols.TrackPath)}
+                        row = New Object() {rowFields(Cols.Title), Convert.ToBoolean(rowFields(Cols.PauseAtEnd)), rowFields(Cols.TrackPath)}
                         Me.gvPlayList.Rows.Add(row)
                     End While
                 End If

@@ -107,7 +107,7 @@ Namespace AxWMPLib
 
         Friend Property Position As Double
             Get
-                If ePlayState = WMPPlayState.wmppsPlaying Then Return dPosition + swClock.Elapsed.TotalSeconds
+                If ePlayState = WMPPlayState.wmppsPlaying Then Return Math.Min(dPosition + swClock.Elapsed.TotalSeconds, oCurrentMedia.duration)
                 Return dPosition
             End Get
             Set(ByVal value As Double)

@@ -12,6 +12,7 @@ Public Class ListTests
         Assert.Empty(frmMain.gvLstTracks.Rows)
         Assert.Equal({sA, sB}, Column(frmMain.gvPlayList, 2).OrderBy(Function(s) s))
         Assert.Equal({"True", "True"}, Column(frmMain.gvPlayList, 1))
+        Assert.Equal(Of Object)(True, frmMain.gvPlayList.Rows(0).Cells(1).FormattedValue)
         Assert.Equal("00:00:05", frmMain.lblPerformanceDuration.Text)
 
         AddToPlaylist(sA)

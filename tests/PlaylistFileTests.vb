@@ -35,6 +35,7 @@ Public Class PlaylistFileTests
         frmMain.LoadToolStripMenuItem.PerformClick()
         Assert.Equal({"A", "B"}, Column(frmMain.gvPlayList, 0))
         Assert.Equal({"True", "False"}, Column(frmMain.gvPlayList, 1))
+        Assert.Equal(Of Object)(True, frmMain.gvPlayList.Rows(0).Cells(1).FormattedValue)
         Assert.Equal("00:00:06", frmMain.lblPerformanceDuration.Text)
         frmMain.btnStartPerformance.PerformClick()
         Assert.Equal("B", frmMain.lblCurrentlyPlaying.Text)
