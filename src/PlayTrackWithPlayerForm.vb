@@ -221,7 +221,7 @@ Public Class PlayTrackWithPlayerForm
                     tmrCurrentTrackUpdates.Enabled = False
                     EnableDisableButtons(True)
                     btnStartPerformance.Enabled = True
-                    ctlPlayer.settings.volume = nCurrentVolume
+                    If bPauseAfterCurrentSong Then ctlPlayer.settings.volume = nCurrentVolume
                 End If
             Case 9
                 Me.lblcurrentState.Text = "Transitioning"
@@ -607,6 +607,7 @@ Public Class PlayTrackWithPlayerForm
                 My.Settings.LastPlayList = sFileName
                 My.Settings.Save()
             Catch ex As Exception
+                If sr IsNot Nothing Then sr.Close()
                 MessageBox.Show("The playlist you are trying to load does not exist, has been moved or may be from an old version of the program.", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
             End Try
         Finally

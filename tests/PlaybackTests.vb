@@ -43,6 +43,7 @@ Public Class PlaybackTests
         Assert.True(frmMain.gvPlayList.Rows(1).Selected)
         Assert.True(UI.WaitUntil(Function() State() = "Stopped"), State)
         Assert.True(frmMain.btnAddToPlayList.Enabled)
+        Assert.Equal(50, frmMain.ctlPlayer.settings.volume)
     End Sub
 
     <Fact>
