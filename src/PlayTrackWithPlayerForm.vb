@@ -413,9 +413,10 @@ Public Class PlayTrackWithPlayerForm
     End Sub
 
     ''' <summary>
-    ''' Expects at least one selected row. The scroll adjustment keeps the moved row in view.
+    ''' With no selected row nothing moves. The scroll adjustment keeps the moved row in view.
     ''' </summary>
     Private Sub btnMoveUp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnMoveUp.Click
+        If Me.gvPlayList.SelectedRows.Count = 0 Then Exit Sub
         Dim iSelectedPos As Integer = Me.gvPlayList.SelectedRows(0).Index
         Dim item As DataGridViewRow = Me.gvPlayList.SelectedRows(0)
         If Not item Is Nothing And iSelectedPos - 1 > -1 Then
@@ -431,10 +432,11 @@ Public Class PlayTrackWithPlayerForm
     End Sub
 
     ''' <summary>
-    ''' Expects at least one selected row. The scroll adjustment keeps the moved row in view when it
+    ''' With no selected row nothing moves. The scroll adjustment keeps the moved row in view when it
     ''' passes the last visible row.
     ''' </summary>
     Private Sub btnMoveDown_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnMoveDown.Click
+        If Me.gvPlayList.SelectedRows.Count = 0 Then Exit Sub
         Dim iSelectedPos As Integer = Me.gvPlayList.SelectedRows(0).Index
         Dim item As DataGridViewRow = Me.gvPlayList.SelectedRows(0)
         If Not item Is Nothing And iSelectedPos + 1 < Me.gvPlayList.Rows.Count Then

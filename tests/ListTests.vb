@@ -71,6 +71,10 @@ Public Class ListTests
         SelectOnly(frmMain.gvPlayList, 0)
         frmMain.btnMoveUp.PerformClick()
         Assert.Equal(sOrder, Column(frmMain.gvPlayList, 2))
+        frmMain.gvPlayList.ClearSelection()
+        frmMain.btnMoveUp.PerformClick()
+        frmMain.btnMoveDown.PerformClick()
+        Assert.Equal(sOrder, Column(frmMain.gvPlayList, 2))
     End Sub
 
     <Fact>
