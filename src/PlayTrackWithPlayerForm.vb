@@ -139,25 +139,24 @@ Public Class PlayTrackWithPlayerForm
     End Sub
 
     ''' <summary>
-    ''' The case numbers are the player's play-state values. Only Stopped and Paused re-enable the
-    ''' list-editing buttons, and Playing disables them again.
+    ''' Only Stopped and Paused re-enable the list-editing buttons, and Playing disables them again.
     ''' </summary>
     Public Sub ctlPlayer_PlayStateChange(ByVal sender As Object, ByVal e As AxWMPLib._WMPOCXEvents_PlayStateChangeEvent) Handles ctlPlayer.PlayStateChange
         Dim nPlayingPos As Integer
         Select Case e.newState
-            Case 0
+            Case WMPPlayState.wmppsUndefined
                 Me.lblcurrentState.Text = "Undefined"
-            Case 1
+            Case WMPPlayState.wmppsStopped
                 Me.lblcurrentState.Text = "Stopped"
                 tmrCurrentTrackUpdates.Enabled = False
                 EnableDisableButtons(True)
                 btnStartPerformance.Enabled = True
-            Case 2
+            Case WMPPlayState.wmppsPaused
                 Me.lblcurrentState.Text = "Paused"
                 tmrCurrentTrackUpdates.Enabled = False
                 EnableDisableButtons(True)
                 btnStartPerformance.Enabled = True
-            Case 3
+            Case WMPPlayState.wmppsPlaying
                 Me.lblcurrentState.Text = "Playing"
                 ' This is the next track starting after a pause-at-end row. It is paused straight
                 ' away, its volume is restored from the mute, and it is rewound to 0 so that
@@ -190,16 +189,16 @@ Public Class PlayTrackWithPlayerForm
                     End If
                 End If
                 EnableDisableButtons(False)
-            Case 4
+            Case WMPPlayState.wmppsScanForward
                 Me.lblcurrentState.Text = "ScanForward"
-            Case 5
+            Case WMPPlayState.wmppsScanReverse
                 Me.lblcurrentState.Text = "ScanReverse"
-            Case 6
+            Case WMPPlayState.wmppsBuffering
                 Me.lblcurrentState.Text = "Buffering"
                 tmrCurrentTrackUpdates.Enabled = False
-            Case 7
+            Case WMPPlayState.wmppsWaiting
                 Me.lblcurrentState.Text = "Waiting"
-            Case 8
+            Case WMPPlayState.wmppsMediaEnded
                 Me.lblcurrentState.Text = "Media Ended"
                 tmrCurrentTrackUpdates.Enabled = False
                 bEndOfTrack = True
@@ -223,15 +222,15 @@ Public Class PlayTrackWithPlayerForm
                     btnStartPerformance.Enabled = True
                     If bPauseAfterCurrentSong Then ctlPlayer.settings.volume = nCurrentVolume
                 End If
-            Case 9
+            Case WMPPlayState.wmppsTransitioning
                 Me.lblcurrentState.Text = "Transitioning"
                 tmrCurrentTrackUpdates.Enabled = False
                 Me.ctlPlayer.Select()
-            Case 10
+            Case WMPPlayState.wmppsReady
                 Me.lblcurrentState.Text = "Ready"
-            Case 11
+            Case WMPPlayState.wmppsReconnecting
                 Me.lblcurrentState.Text = "Reconnecting"
-            Case 12
+            Case WMPPlayState.wmppsLast
                 Me.lblcurrentState.Text = "Last"
             Case Else
                 Me.lblcurrentState.Text = "Unknown State: " & e.newState.ToString
