@@ -115,8 +115,7 @@ Public Class PlayTrackWithPlayerForm
     End Sub
 
     Private Sub PlayListMenuItemClick(ByVal sender As Object, ByVal e As System.EventArgs)
-        Dim mnu As ToolStripMenuItem = New ToolStripMenuItem
-        mnu = CType(sender, ToolStripMenuItem)
+        Dim mnu As ToolStripMenuItem = CType(sender, ToolStripMenuItem)
         LoadPlayListFromFile(mnu.Text)
     End Sub
 
@@ -215,7 +214,7 @@ Public Class PlayTrackWithPlayerForm
 
                 ' On the last row no further track reaches Playing, so the volume muted above
                 ' would never be restored there. It is restored here instead.
-                If Convert.ToBoolean(nCurrentlyPlayingPos = gvPlayList.Rows.Count - 1) Then
+                If nCurrentlyPlayingPos = gvPlayList.Rows.Count - 1 Then
                     Me.lblcurrentState.Text = "Stopped"
                     tmrCurrentTrackUpdates.Enabled = False
                     EnableDisableButtons(True)
@@ -532,7 +531,7 @@ Public Class PlayTrackWithPlayerForm
                     End If
                     sw.WriteLine(ctlPlayer.Ctlcontrols.currentPosition)
                     For Each row As DataGridViewRow In gvPlayList.Rows
-                        sw.WriteLine(row.Cells(0).Value & "|" & row.Cells(1).Value & "|" & row.Cells(2).Value)
+                        sw.WriteLine(row.Cells(Cols.Title).Value & "|" & row.Cells(Cols.PauseAtEnd).Value & "|" & row.Cells(Cols.TrackPath).Value)
                     Next
                     sw.Flush()
                     sw.Close()
