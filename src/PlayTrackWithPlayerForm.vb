@@ -26,7 +26,7 @@ Public Class PlayTrackWithPlayerForm
     Private nCurrentlyPlayingPos As Integer = 0
     Private nCurrentVolume As Integer = 0
     Private bPauseAfterCurrentSong As Boolean = False
-    Private IWMPCdromRip As IWMPCdromRip
+    Private oCdromRip As IWMPCdromRip
 
     ''' <summary>
     ''' KeyPreview is on, so space toggles pause and play from any focused control. The player
@@ -203,7 +203,7 @@ Public Class PlayTrackWithPlayerForm
                 bEndOfTrack = True
                 ' nCurrentlyPlayingPos still points at the row that just ended. If that row asks
                 ' for a pause, the volume is muted now so that the next track starts silently. It
-                ' is then paused in the Playing case below.
+                ' is then paused in the Playing case above.
                 If Convert.ToBoolean(gvPlayList.Rows.Item(nCurrentlyPlayingPos).Cells(Cols.PauseAtEnd).Value) Then
                     bPauseAfterCurrentSong = True
                     nCurrentVolume = ctlPlayer.settings.volume
@@ -297,7 +297,7 @@ Public Class PlayTrackWithPlayerForm
     ''' use. sPlayListRestartTrack is the row index saved on the first line of the playlist file.
     ''' </summary>
     Private Sub QuePlaylist()
-        BuildPlayListFromListBox(gvPlayList)
+        BuildPlayListFromGrid(gvPlayList)
         If ctlPlayer.currentPlaylist.count > 0 Then
             EnableDisableButtons(False)
             If bRestartPlaylist = True Then
@@ -318,11 +318,11 @@ Public Class PlayTrackWithPlayerForm
     ''' The player's list is cleared first. It is only replaced when the grid has rows, so an empty
     ''' grid leaves it empty.
     ''' </summary>
-    Private Sub BuildPlayListFromListBox(ByVal lstBox As DataGridView)
+    Private Sub BuildPlayListFromGrid(ByVal gvList As DataGridView)
         Dim newPlaylst As IWMPPlaylist
         newPlaylst = ctlPlayer.newPlaylist("Live Performance PlayList", "")
         ctlPlayer.currentPlaylist.clear()
-        For Each Item As DataGridViewRow In lstBox.Rows
+        For Each Item As DataGridViewRow In gvList.Rows
             Dim mediaItem As IWMPMedia = ctlPlayer.newMedia(Item.Cells(Cols.TrackPath).Value)
             newPlaylst.appendItem(mediaItem)
         Next
@@ -486,8 +486,8 @@ Public Class PlayTrackWithPlayerForm
                 Case "/u"
                     Dim sInstalledLocation = sArg.Split("=")(1)
                     Dim sSystem = System.Environment.GetFolderPath(Environment.SpecialFolder.System)
-                    Dim syntaxInfo As ProcessStartInfo = New ProcessStartInfo(sSystem & "\msiexec.exe", "/i " & sInstalledLocation)
-                    System.Diagnostics.Process.Start(syntaxInfo)
+                    Dim startInfo As ProcessStartInfo = New ProcessStartInfo(sSystem & "\msiexec.exe", "/i " & sInstalledLocation)
+                    System.Diagnostics.Process.Start(startInfo)
                     Me.Close()
                     Application.Exit()
                     End
@@ -718,20 +718,20 @@ Public Class PlayTrackWithPlayerForm
     ''' seconds).
     ''' </summary>
     Private Sub FadeTrackOut(ByVal bPauseit As Boolean)
-        Dim iMilliSeconds As Integer
-        Dim iVolumeChangeIncrement As Double
-        iMilliSeconds = Convert.ToInt32(updnFadeOutSecs.Value)
+        Dim iSeconds As Integer
+        Dim dVolumeChangeIncrement As Double
+        iSeconds = Convert.ToInt32(updnFadeOutSecs.Value)
         nCurrentVolume = ctlPlayer.settings.volume
         ' Example: volume 60 over 3 seconds gives 60 / 3 / 8 = 2.5 per step, so 24 steps take
         ' about 3 seconds.
-        iVolumeChangeIncrement = nCurrentVolume / iMilliSeconds / 8.0
+        dVolumeChangeIncrement = nCurrentVolume / iSeconds / 8.0
         ' The volume setting is an integer, so the result of each subtraction is rounded. A step
         ' of 0.5 or less can round back to the same volume, and the loop would never reach 0. A
         ' step of 0.51 always lowers it by at least 1.
-        If iVolumeChangeIncrement < 0.51 Then iVolumeChangeIncrement = 0.51
+        If dVolumeChangeIncrement < 0.51 Then dVolumeChangeIncrement = 0.51
         Dim iCounter As Integer = 0
         Do
-            ctlPlayer.settings.volume -= iVolumeChangeIncrement
+            ctlPlayer.settings.volume -= dVolumeChangeIncrement
             System.Threading.Thread.Sleep(125)
             iCounter += 1
         Loop Until ctlPlayer.settings.volume = 0 Or iCounter = 1000
@@ -780,7 +780,7 @@ Public Class PlayTrackWithPlayerForm
         End If
     End Sub
 
-    Private Sub gvPlayList_CellContentClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles gvPlayList.ColumnHeaderMouseClick
+    Private Sub gvPlayList_ColumnHeaderMouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles gvPlayList.ColumnHeaderMouseClick
         If e.ColumnIndex = Cols.PauseAtEnd And e.RowIndex = -1 Then
             If e.RowIndex = -1 Then
                 For Each row As DataGridViewRow In gvPlayList.Rows
